@@ -51,6 +51,16 @@ Public Class SysTests
             Loop
         End Sub
 
+        ''' <summary>Answers the channel prompt, then the range prompt with each range in turn.</summary>
+        Public Sub Choose(channel As String, ParamArray ranges() As String)
+            WaitFor("Please Input DA Channel[0-3]:")
+            Send(channel & vbLf)
+            For answered As Integer = 0 To ranges.Length - 1
+                WaitFor("Please Select Output Range[0-3]:", answered + 1)
+                Send(ranges(answered) & vbLf)
+            Next
+        End Sub
+
         Public Sub Send(keys As String)
             Program.StandardInput.Write(keys)
             Program.StandardInput.Flush()
@@ -72,10 +82,7 @@ Public Class SysTests
     <Fact>
     Public Sub StreamsTheSineTableToTheChosenChannelInTheChosenRange()
         Using program As New Run()
-            program.WaitFor("Please Input DA Channel[0-3]:")
-            program.Send("1" & vbLf)
-            program.WaitFor("Please Select Output Range[0-3]:")
-            program.Send("3" & vbLf)
+            program.Choose("1", "3")
             program.WaitFor("Write...")
             program.Send(Esc)
             Assert.True(program.Ends())
@@ -89,20 +96,14 @@ Public Class SysTests
     <Fact>
     Public Sub RefusesARangeOutsideTheMenuAndAChannelOutsideTheCard()
         Using program As New Run()
-            program.WaitFor("Please Input DA Channel[0-3]:")
-            program.Send("1" & vbLf)
-            program.WaitFor("Please Select Output Range[0-3]:")
-            program.Send("7" & vbLf)
-            program.WaitFor("Please Select Output Range[0-3]:", 2)
-            program.Send("3" & vbLf)
+            program.Choose("1", "7", "3")
             program.WaitFor("We are outputing DA data.")
             program.Send(Esc)
             Assert.True(program.Ends())
             Assert.Contains("PCI2007 DA1 range 3: 16384 samples written", program.Errors.ToString())
         End Using
         Using program As New Run()
-            program.WaitFor("Please Input DA Channel[0-3]:")
-            program.Send("4" & vbLf)
+            program.Choose("4")
             Assert.True(program.Ends())
             Assert.Contains("Init Device AD Error....", program.Output.ToString())
             Assert.DoesNotContain("samples written", program.Errors.ToString())
