@@ -99,7 +99,7 @@ Module ART2153
    Public Declare Function ART2153_GetDiskFreeBytes Lib "ART2153" (ByVal DiskName As String) As ULong
    Public Declare Function ART2153_CreateSystemEvent Lib "ART2153" () As IntPtr
    Public Declare Function ART2153_ReleaseSystemEvent Lib "ART2153" (ByVal hEvent As IntPtr) As Boolean
-   Public Declare Function ART2153_CreateVBThread Lib "ART2153" (ByVal hThread As IntPtr, ByVal RoutineAddr As String) As Boolean
+   Public Declare Function ART2153_CreateVBThread Lib "ART2153" (ByRef hThread As IntPtr, ByVal RoutineAddr As IntPtr) As Boolean
    Public Declare Function ART2153_TerminateVBThread Lib "ART2153" (ByVal hThread As IntPtr) As Boolean
    Public Declare Function ART2153_DelayTimeUs Lib "ART2153" (ByVal hDevice As IntPtr, ByVal nTimeUs As Int32) As Boolean
 

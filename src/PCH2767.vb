@@ -115,7 +115,7 @@ Module PCH2767
     Public Declare Function PCH2767_CreateDevice Lib "PCH2767" (ByVal DeviceLgcID As Integer) As IntPtr
     Public Declare Function PCH2767_CreateDeviceEx Lib "PCH2767" (ByVal DevicePhysID As Integer) As IntPtr
     Public Declare Function PCH2767_GetDeviceCount Lib "PCH2767" (ByVal hDevice As IntPtr) As Integer
-    Public Declare Function PCH2767_GetDeviceCurrentID Lib "PCH2767" (ByVal hDevice As IntPtr, DeviceLgcID As UInteger, DevicePhysID As UInteger) As Boolean
+    Public Declare Function PCH2767_GetDeviceCurrentID Lib "PCH2767" (ByVal hDevice As IntPtr, ByRef DeviceLgcID As UInteger, ByRef DevicePhysID As UInteger) As Boolean
     Public Declare Function PCH2767_ListDeviceDlg Lib "PCH2767" (ByVal hDevice As IntPtr) As Boolean
     Public Declare Function PCH2767_ReleaseDevice Lib "PCH2767" (ByVal hDevice As IntPtr) As Boolean
     Public Declare Function PCH2767_ResetDeviceDA Lib "PCH2767" (ByVal hDevice As IntPtr, ByRef pDAPara As PCH2767_PARA_DA) As Boolean
@@ -143,36 +143,36 @@ Module PCH2767
     Public Declare Function PCH2767_LoadParaDA Lib "PCH2767" (ByVal hDevice As IntPtr, ByRef pDAPara As PCH2767_PARA_DA) As Boolean
     Public Declare Function PCH2767_ResetParaDA Lib "PCH2767" (ByVal hDevice As IntPtr, ByRef pDAPara As PCH2767_PARA_DA) As Boolean
     Public Declare Function PCH2767_GetDeviceAddr Lib "PCH2767" (ByVal hDevice As IntPtr, ByRef LinearAddr As UInteger, ByRef PhysAddr As UInteger, ByVal RegisterID As Integer) As Boolean
-    Public Declare Function PCH2767_GetDeviceBar Lib "PCH2767" (ByVal hDevice As IntPtr, ByRef pulPCIBar() As UInteger) As Boolean
+    Public Declare Function PCH2767_GetDeviceBar Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal pulPCIBar() As UInteger) As Boolean
     Public Declare Function PCH2767_WriteRegisterByte Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal LinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
     Public Declare Function PCH2767_WriteRegisterWord Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal LinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As Integer) As Boolean
     Public Declare Function PCH2767_WriteRegisterULong Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal LinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
-    Public Declare Function PCH2767_ReadRegisterByte Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal LinearAddr As UInteger, ByVal OffsetBytes As UInteger) As Boolean
-    Public Declare Function PCH2767_ReadRegisterWord Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal LinearAddr As UInteger, ByVal OffsetBytes As UInteger) As Boolean
-    Public Declare Function PCH2767_ReadRegisterULong Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal LinearAddr As UInteger, ByVal OffsetBytes As UInteger) As Boolean
+    Public Declare Function PCH2767_ReadRegisterByte Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal LinearAddr As UInteger, ByVal OffsetBytes As UInteger) As Byte
+    Public Declare Function PCH2767_ReadRegisterWord Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal LinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UShort
+    Public Declare Function PCH2767_ReadRegisterULong Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal LinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UInteger
     Public Declare Function PCH2767_WritePortByte Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal nPort As UInteger, ByVal Value As Byte) As Boolean
     Public Declare Function PCH2767_WritePortWord Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal nPort As UInteger, ByVal Value As Integer) As Boolean
     Public Declare Function PCH2767_WritePortULong Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal nPort As UInteger, ByVal Value As UInteger) As Boolean
     Public Declare Function PCH2767_ReadPortByte Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal nPort As UInteger) As Byte
     Public Declare Function PCH2767_ReadPortWord Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal nPort As UInteger) As Integer
     Public Declare Function PCH2767_ReadPortULong Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal nPort As UInteger) As UInteger
-    Public Declare Function PCH2767_CreateFileObject Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strFileName As Integer, ByVal Mode As Integer) As IntPtr
-    Public Declare Function PCH2767_WriteFile Lib "PCH2767" (ByVal hFileObject As IntPtr, ByVal pDataBuffer As Integer, ByVal nWriteSizeBytes As UInteger) As Boolean
-    Public Declare Function PCH2767_ReadFile Lib "PCH2767" (ByVal hFileObject As IntPtr, ByVal pDataBuffer As Integer, ByVal nOffsetBytes As Integer, ByVal nReadSizeBytes As Integer) As Boolean
+    Public Declare Function PCH2767_CreateFileObject Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strFileName As String, ByVal Mode As Integer) As IntPtr
+    Public Declare Function PCH2767_WriteFile Lib "PCH2767" (ByVal hFileObject As IntPtr, ByRef pDataBuffer As UInteger, ByVal nWriteSizeBytes As UInteger) As Boolean
+    Public Declare Function PCH2767_ReadFile Lib "PCH2767" (ByVal hFileObject As IntPtr, ByRef pDataBuffer As UInteger, ByVal nOffsetBytes As Integer, ByVal nReadSizeBytes As Integer) As Boolean
     Public Declare Function PCH2767_SetFileOffset Lib "PCH2767" (ByVal hFileObject As IntPtr, ByVal nOffsetBytes As Integer) As Boolean
     Public Declare Function PCH2767_GetFileLength Lib "PCH2767" (ByVal hFileObject As IntPtr) As UInteger
     Public Declare Function PCH2767_ReleaseFile Lib "PCH2767" (ByVal hFileObject As IntPtr) As Boolean
-    Public Declare Function PCH2767_GetDiskFreeBytes Lib "PCH2767" (ByVal strDiskName As Integer) As ULong
-    Public Declare Function PCH2767_CreateSystemEvent Lib "PCH2767" (ByVal [void] As Object) As IntPtr
+    Public Declare Function PCH2767_GetDiskFreeBytes Lib "PCH2767" (ByVal strDiskName As String) As ULong
+    Public Declare Function PCH2767_CreateSystemEvent Lib "PCH2767" () As IntPtr
     Public Declare Function PCH2767_ReleaseSystemEvent Lib "PCH2767" (ByVal hEvent As IntPtr) As Boolean
-    Public Declare Function PCH2767_kbhit Lib "PCH2767" (ByVal [void] As Object) As Boolean
-    Public Declare Function PCH2767_getch Lib "PCH2767" (ByVal [void] As Object) As UInteger
-    Public Declare Function PCH2767_SaveParaInt Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strParaName As Integer, ByVal nValue As Integer) As Boolean
-    Public Declare Function PCH2767_LoadParaInt Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strParaName As Integer, ByVal nDefaultVal As Integer) As UInteger
-    Public Declare Function PCH2767_SaveParaString Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strParaName As Integer, ByVal strParaVal As Integer) As Boolean
-    Public Declare Function PCH2767_LoadParaString Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strParaName As Integer, ByVal strParaVal As Integer, ByVal strDefaultVal As Integer) As Boolean
-    Public Declare Function PCH2767_GetLastErrorEx Lib "PCH2767" (ByVal strFuncName As Integer, ByVal strErrorMsg As Integer) As UInteger
-    Public Declare Function PCH2767_RemoveLastErrorEx Lib "PCH2767" (ByVal strFuncName As Integer) As Boolean
+    Public Declare Function PCH2767_kbhit Lib "PCH2767" () As Boolean
+    Public Declare Function PCH2767_getch Lib "PCH2767" () As UInteger
+    Public Declare Function PCH2767_SaveParaInt Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strParaName As String, ByVal nValue As Integer) As Boolean
+    Public Declare Function PCH2767_LoadParaInt Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strParaName As String, ByVal nDefaultVal As Integer) As UInteger
+    Public Declare Function PCH2767_SaveParaString Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strParaName As String, ByVal strParaVal As String) As Boolean
+    Public Declare Function PCH2767_LoadParaString Lib "PCH2767" (ByVal hDevice As IntPtr, ByVal strParaName As String, ByVal strParaVal As String, ByVal strDefaultVal As String) As Boolean
+    Public Declare Function PCH2767_GetLastErrorEx Lib "PCH2767" (ByVal strFuncName As String, ByVal strErrorMsg As String) As UInteger
+    Public Declare Function PCH2767_RemoveLastErrorEx Lib "PCH2767" (ByVal strFuncName As String) As Boolean
 #End Region
 
 End Module

@@ -560,7 +560,7 @@ namespace Sys
         * @return Non-null file handle value
         ***********************/
         [DllImport("PCI2326_32.DLL")]
-        public static extern IntPtr PCI2326_CreateFileObject(IntPtr hDevice, ref string strFileName, Int32 Mode);
+        public static extern IntPtr PCI2326_CreateFileObject(IntPtr hDevice, string strFileName, Int32 Mode);
 
         /********************//**
         * @fn	PCI2326_WriteFile(HANDLE hFileObject, USHORT* pDataBuffer, ULONG nWriteSizeBytes);
@@ -630,7 +630,7 @@ namespace Sys
         * @return Available bytes
         ***********************/
         [DllImport("PCI2326_32.DLL")]
-        public static extern int PCI2326_GetDiskFreeBytes(ref string strDiskName);
+        public static extern int PCI2326_GetDiskFreeBytes(string strDiskName);
 
         /********************//**
         * @fn	PCI2326_CreateSystemEvent();
@@ -660,7 +660,7 @@ namespace Sys
         * @return 0 - success, -1 - error;
         ***********************/
         [DllImport("PCI2326_32.DLL")]
-        public static extern Int32 PCI2326_SaveParaInt(IntPtr hDevice, ref string strParaName, int nValue);
+        public static extern Int32 PCI2326_SaveParaInt(IntPtr hDevice, string strParaName, int nValue);
 
         /********************//**
         * @fn	PCI2326_LoadParaInt(HANDLE hDevice, const char* strParaName, int nDefaultVal);
@@ -673,7 +673,7 @@ namespace Sys
         * @return Value of parameter
        ***********************/
         [DllImport("PCI2326_32.DLL")]
-        public static extern UInt32 PCI2326_LoadParaInt(IntPtr hDevice, ref string strParaName, int nDefaultVal);
+        public static extern UInt32 PCI2326_LoadParaInt(IntPtr hDevice, string strParaName, int nDefaultVal);
 
         /********************//**
         * @fn	PCI2326_SaveParaString(HANDLE hDevice, const char* strParaName, const char* strParaVal);
@@ -686,7 +686,7 @@ namespace Sys
         * @return 0 if success, -1 if failure
         ***********************/
         [DllImport("PCI2326_32.DLL")]
-        public static extern Int32 PCI2326_SaveParaString(IntPtr hDevice, ref string strParaName, ref string strParaVal);
+        public static extern Int32 PCI2326_SaveParaString(IntPtr hDevice, string strParaName, string strParaVal);
 
         /********************//**
         * @fn	PCI2326_LoadParaString(HANDLE hDevice, const char* strParaName, char* strParaVal, char* strDefaultVal);
@@ -700,7 +700,7 @@ namespace Sys
         * @return 0 if success, -1 if failure
         ***********************/
         [DllImport("PCI2326_32.DLL")]
-        public static extern Int32 PCI2326_LoadParaString(IntPtr hDevice, ref string strParaName, ref string strParaVal, ref string strDefaultVal);
+        public static extern Int32 PCI2326_LoadParaString(IntPtr hDevice, string strParaName, System.Text.StringBuilder strParaVal, string strDefaultVal);
 
         /********************//**
         * @fn	PCI2326_GetLastErrorEx(const char* strFuncName, const char* strErrorMsg)
@@ -719,7 +719,7 @@ namespace Sys
         * @return 0 if success, -1 if failure
         ***********************/
         [DllImport("PCI2326_32.DLL")]
-        public static extern Int32 PCI2326_RemoveLastErrorEx(ref string strFuncName);
+        public static extern Int32 PCI2326_RemoveLastErrorEx(string strFuncName);
 
         /********************//**
         * @fn	PCI2326_DelayTimeUs (HANDLE hDevice, int nTimeUs);

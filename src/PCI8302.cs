@@ -672,7 +672,7 @@ namespace Sys
         ///</summary>
         [DllImport("PCI8302.DLL")]
         public static extern bool PCI8302_GetDeviceBar(IntPtr hDevice, //设备对象句柄
-                                                        uint pulPCIBar//获取Bar的ID编号（0 ~ 5）
+                                                        ref uint pulPCIBar//获取Bar的ID编号（0 ~ 5）
         );
 
         //****************************************************************************
@@ -819,7 +819,7 @@ namespace Sys
         ///文件操作函数：创建指定文件的文件对象（文件已经存在）
         ///</summary>
         [DllImport("PCI8302.DLL")]
-        public static extern IntPtr PCI8302_CreateFileObject(IntPtr hDevice, ref string strFileName, int Mode);
+        public static extern IntPtr PCI8302_CreateFileObject(IntPtr hDevice, string strFileName, int Mode);
 
 
 
@@ -845,7 +845,7 @@ namespace Sys
         ///文件操作函数： 从已存在的文件中指定位置读取指定数量的字节到指定的内存区
         ///</summary>
         [DllImport("PCI8302.DLL")]
-        public static extern bool PCI8302_ReadFile(IntPtr hFileObject, ref string pDataBuffer, int nOffsetBytes, int nReadSizeBytes);
+        public static extern bool PCI8302_ReadFile(IntPtr hFileObject, ref ushort pDataBuffer, int nOffsetBytes, int nReadSizeBytes);
 
 
 
@@ -869,7 +869,7 @@ namespace Sys
         ///文件操作函数： 将获取指定文件的长度信息
         ///</summary>
         [DllImport("PCI8302.DLL")]
-        public static extern uint PCI8302_GetFileLength(int hFileObject);
+        public static extern uint PCI8302_GetFileLength(IntPtr hFileObject);
 
 
 
@@ -881,7 +881,7 @@ namespace Sys
         ///文件操作函数： 将迁出指定文件以便有机会处理
         ///</summary>
         [DllImport("PCI8302.DLL")]
-        public static extern bool PCI8302_ReleaseFile(int hFileObject);
+        public static extern bool PCI8302_ReleaseFile(IntPtr hFileObject);
 
 
 
@@ -893,7 +893,7 @@ namespace Sys
         ///文件操作函数： 获取磁盘空闲区大小（单位：字节）
         ///</summary>
         [DllImport("PCI8302.DLL")]
-        public static extern ulong PCI8302_GetDiskFreeBytes(ref string strDiskName);
+        public static extern ulong PCI8302_GetDiskFreeBytes(string strDiskName);
 
 
         //****************************************************************************
@@ -941,7 +941,7 @@ namespace Sys
         ///</summary>
         [DllImport("PCI8302.DLL")]
         public static extern bool PCI8302_SaveParaInt(IntPtr hDevice,
-                                                        ref string strParaName,//参数名称（如取缺省时为 0 ）
+                                                        string strParaName,//参数名称（如取缺省时为 0 ）
                                                         int nValue);//整型参数值
 
 
@@ -956,7 +956,7 @@ namespace Sys
         ///</summary>
         [DllImport("PCI8302.DLL")]
         public static extern uint PCI8302_LoadParaInt(IntPtr hDevice,
-                                                        ref string strParaName,// 参数名称（如取缺省时为 0 ）
+                                                        string strParaName,// 参数名称（如取缺省时为 0 ）
                                                         int nDefaultVal);// 缺省参数值
 
 
@@ -971,8 +971,8 @@ namespace Sys
         ///</summary>
         [DllImport("PCI8302.DLL")]
         public static extern bool PCI8302_SaveParaString(IntPtr hDevice,
-                                                        ref string strParaName,// 参数名称（如取缺省时为 0 ）
-                                                        ref string strParaVal);//字符串参数存储
+                                                        string strParaName,// 参数名称（如取缺省时为 0 ）
+                                                        string strParaVal);//字符串参数存储
 
 
         //****************************************************************************
@@ -986,9 +986,9 @@ namespace Sys
         ///</summary>
         [DllImport("PCI8302.DLL")]
         public static extern bool PCI8302_LoadParaString(IntPtr hDevice,
-                                                        ref string strParaName,// 参数名称（如取缺省时为 0 ）
-                                                        ref string strParaVal,//加载字符串参数
-                                                        ref string strDefaultVal);//缺省目标字符串参数
+                                                        string strParaName,// 参数名称（如取缺省时为 0 ）
+                                                        System.Text.StringBuilder strParaVal,//加载字符串参数
+                                                        string strDefaultVal);//缺省目标字符串参数
 
 
         //****************************************************************************
@@ -999,7 +999,7 @@ namespace Sys
         ///文件操作函数：  从缓冲区获取错误信息
         ///</summary>
         [DllImport("PCI8302.DLL")]
-        public static extern uint PCI8302_GetLastErrorEx(ref string strFuncName, ref string strErrorMsg);
+        public static extern uint PCI8302_GetLastErrorEx(string strFuncName, System.Text.StringBuilder strErrorMsg);
 
 
 
@@ -1011,6 +1011,6 @@ namespace Sys
         ///文件操作函数：  从错误条中删除（取走 / 剔除）上一次获取的错误条
         ///</summary>
         [DllImport("PCI8302.DLL")]
-        public static extern bool PCI8302_RemoveLastErrorEx(ref string strFuncName);
+        public static extern bool PCI8302_RemoveLastErrorEx(string strFuncName);
     };
 }

@@ -98,11 +98,10 @@ namespace Sys
 		public static extern int PCI8605_CreateDevice(int DeviceID);
 
 		/// <summary>
-		/// The parameter is an object, so the default marshaling for object applies to whatever is
-		/// passed here.
+		/// DevicePhysID is passed as a plain int, the physical ID of the card to open.
 		/// </summary>
 		[DllImport("PCI8605", EntryPoint = "PCI8605_CreateDeviceEx", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-		public static extern int PCI8605_CreateDeviceEx(object DevicePhysID);
+		public static extern int PCI8605_CreateDeviceEx(int DevicePhysID);
 
 		[DllImport("PCI8605", EntryPoint = "PCI8605_GetDeviceCount", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
 		public static extern int PCI8605_GetDeviceCount(int hDevice);
@@ -144,11 +143,11 @@ namespace Sys
 		public static extern bool PCI8605_GetDevStatusProAD(int hDevice, ref PCI8605_STATUS_AD pADStatus);
 
 		/// <summary>
-		/// The buffer is typed as int here but the count is still given in words. Size the array to
-		/// match what the native side writes.
+		/// The buffer takes 16-bit words, as in the Npt read: pass the first element of a short array,
+		/// which must hold nReadSizeWords elements.
 		/// </summary>
 		[DllImport("PCI8605", EntryPoint = "PCI8605_ReadDeviceProAD_Half", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-		public static extern bool PCI8605_ReadDeviceProAD_Half(int hDevice, ref int pADBuffer, int nReadSizeWords, ref int nRetSizeWords);
+		public static extern bool PCI8605_ReadDeviceProAD_Half(int hDevice, ref short pADBuffer, int nReadSizeWords, ref int nRetSizeWords);
 
 		[DllImport("PCI8605", EntryPoint = "PCI8605_StopDeviceProAD", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
 		public static extern bool PCI8605_StopDeviceProAD(int hDevice);
@@ -170,7 +169,7 @@ namespace Sys
 		/// must hold nReadSizeWords elements.
 		/// </summary>
 		[DllImport("PCI8605", EntryPoint = "PCI8605_ReadDeviceIntAD", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-		public static extern bool PCI8605_ReadDeviceIntAD(int hDevice, ref int pADBuffer, int nReadSizeWords, ref int nRetSizeWords);
+		public static extern bool PCI8605_ReadDeviceIntAD(int hDevice, ref short pADBuffer, int nReadSizeWords, ref int nRetSizeWords);
 
 		[DllImport("PCI8605", EntryPoint = "PCI8605_StopDeviceIntAD", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
 		public static extern bool PCI8605_StopDeviceIntAD(int hDevice);

@@ -721,7 +721,7 @@ Module PXI8757
     ) As Boolean
 
     Declare Function PXI8757_getch Lib "PXI8757" ( _
-     ) As String
+     ) As Integer
 
 #End Region
 

@@ -174,16 +174,16 @@ Module PXI9622
     ''' A Declare with no charset keyword marshals String as ANSI. Mode is a Short, so any flag
     ''' combination above 32767 cannot be passed.
     ''' </summary>
-    Declare Function PXI9622_CreateFileObject Lib "PXI9622" (ByVal hDevice As Integer, ByRef strFileName As String, ByVal Mode As Short) As Integer
+    Declare Function PXI9622_CreateFileObject Lib "PXI9622" (ByVal hDevice As Integer, ByVal strFileName As String, ByVal Mode As Short) As Integer
     Declare Function PXI9622_WriteFile Lib "PXI9622" (ByVal hFileObject As Integer, ByRef pDataBuffer As Short, ByVal nWriteSizeBytes As Integer) As Boolean
     Declare Function PXI9622_ReadFile Lib "PXI9622" (ByVal hFileObject As Integer, ByRef pDataBuffer As Short, ByVal nOffsetBytes As Integer, ByVal nReadSizeBytes As Integer) As Boolean
     Declare Function PXI9622_SetFileOffset Lib "PXI9622" (ByVal hFileObject As Integer, ByVal nOffsetBytes As Integer) As Boolean
     Declare Function PXI9622_GetFileLength Lib "PXI9622" (ByVal hFileObject As Integer) As Integer
     Declare Function PXI9622_ReleaseFile Lib "PXI9622" (ByVal hFileObject As Integer) As Boolean
-    Declare Function PXI9622_GetDiskFreeBytes Lib "PXI9622" (ByRef strDiskName As String) As Long
+    Declare Function PXI9622_GetDiskFreeBytes Lib "PXI9622" (ByVal strDiskName As String) As Long
     Declare Function PXI9622_CreateSystemEvent Lib "PXI9622" () As Integer
     Declare Function PXI9622_ReleaseSystemEvent Lib "PXI9622" (ByVal hEvent As Integer) As Boolean
-    Declare Function PXI9622_CreateVBThread Lib "PXI9622" (ByRef hThread As Integer, ByRef RoutineAddr As Integer) As Boolean
+    Declare Function PXI9622_CreateVBThread Lib "PXI9622" (ByRef hThread As Integer, ByVal RoutineAddr As Integer) As Boolean
     Declare Function PXI9622_TerminateVBThread Lib "PXI9622" (ByVal hThread As Integer) As Boolean
 
 

@@ -98,7 +98,7 @@ Module Sys
     End Sub
 
     Function SelectOutputRange() As Int32
-        Dim chValue As UInt32
+        Dim chValue As Int32
         Do
             Console.WriteLine()
             Console.WriteLine("0.  0V    ～ +5V\n")
@@ -106,7 +106,7 @@ Module Sys
             Console.WriteLine("2. -5V   ～ +5V\n")
             Console.WriteLine("3. -10V  ～ +10V\n")
             Console.WriteLine("Please Select Output Range[0-3]:")
-            chValue = CUInt(Convert.ToInt32(Console.ReadLine()))
+            chValue = Convert.ToInt32(Console.ReadLine())
             If (chValue < 0) Or (chValue > 3) Then Continue Do
             Return (chValue)
         Loop While (1)

@@ -527,10 +527,10 @@ Namespace Sys
         Public Declare Function USB3106_AI_ScaleVoltToBin Lib "USB3106" (ByRef pRangeInfo As USB3106_AI_VOLT_RANGE_INFO, ByVal pGainInfo As IntPtr, _
                                                                           ByVal nBinArray As Int16(), ByVal fVoltArray As Double(), _
                                                                           ByVal nScaleSamps As UInt32, ByRef npSampsScaled As UInt32) As Boolean
-        Public Declare Function USB3106_AI_VerifyParam Lib "USB3106" (ByRef hDevice As IntPtr, ByRef pAIParam As USB3106_AI_PARAM) As Boolean
-        Public Declare Function USB3106_AI_LoadParam Lib "USB3106" (ByRef hDevice As IntPtr, ByRef pAIParam As USB3106_AI_PARAM) As Boolean
-        Public Declare Function USB3106_AI_SaveParam Lib "USB3106" (ByRef hDevice As IntPtr, ByRef pAIParam As USB3106_AI_PARAM) As Boolean
-        Public Declare Function USB3106_AI_ResetParam Lib "USB3106" (ByRef hDevice As IntPtr, ByRef pAIParam As USB3106_AI_PARAM) As Boolean
+        Public Declare Function USB3106_AI_VerifyParam Lib "USB3106" (ByVal hDevice As IntPtr, ByRef pAIParam As USB3106_AI_PARAM) As Boolean
+        Public Declare Function USB3106_AI_LoadParam Lib "USB3106" (ByVal hDevice As IntPtr, ByRef pAIParam As USB3106_AI_PARAM) As Boolean
+        Public Declare Function USB3106_AI_SaveParam Lib "USB3106" (ByVal hDevice As IntPtr, ByRef pAIParam As USB3106_AI_PARAM) As Boolean
+        Public Declare Function USB3106_AI_ResetParam Lib "USB3106" (ByVal hDevice As IntPtr, ByRef pAIParam As USB3106_AI_PARAM) As Boolean
 
         ' ***************************************************************************
         ' APIs for AO function

@@ -55,16 +55,16 @@ Module USB3106RSV
     Public Declare Function USB3106_DEV_GetPowerMode Lib "USB3106.dll" (ByVal hDevice As IntPtr, ByRef pPowerMode As UInteger) As Boolean
 
     '----- USB3106_FILE.INI -----
-    Public Declare Function USB3106_FILE_Create Lib "USB3106.dll" (ByRef strFileName As String, ByVal nOptMode As Integer) As IntPtr
-    Public Declare Function USB3106_FILE_Read Lib "USB3106.dll" (ByVal hFile As IntPtr, ByRef pDataBuffer As IntPtr, ByVal nSizeBytes As UInteger) As UInteger
-    Public Declare Function USB3106_FILE_Write Lib "USB3106.dll" (ByVal hFile As IntPtr, ByRef pDataBuffer As IntPtr, ByVal nSizeBytes As UInteger) As UInteger
+    Public Declare Function USB3106_FILE_Create Lib "USB3106.dll" (ByVal strFileName As String, ByVal nOptMode As Integer) As IntPtr
+    Public Declare Function USB3106_FILE_Read Lib "USB3106.dll" (ByVal hFile As IntPtr, ByVal pDataBuffer As IntPtr, ByVal nSizeBytes As UInteger) As UInteger
+    Public Declare Function USB3106_FILE_Write Lib "USB3106.dll" (ByVal hFile As IntPtr, ByVal pDataBuffer As IntPtr, ByVal nSizeBytes As UInteger) As UInteger
     Public Declare Function USB3106_FILE_GetLength Lib "USB3106.dll" (ByVal hFile As IntPtr) As UInt64
     ''' <summary>
     ''' nOffsetBytes is a 64-bit Long so offsets beyond 4 GB fit. nBaseMode takes a
     ''' USB3106_FILE_BASEMODE_* value.
     ''' </summary>
     Public Declare Function USB3106_FILE_SetOffset Lib "USB3106.dll" (ByVal hFile As IntPtr, ByVal nOffsetBytes As Long, ByVal nBaseMode As Integer) As Boolean
-    Public Declare Function USB3106_FILE_GetDiskFreeBytes Lib "USB3106.dll" (ByRef strDiskName As String) As UInt64
+    Public Declare Function USB3106_FILE_GetDiskFreeBytes Lib "USB3106.dll" (ByVal strDiskName As String) As UInt64
     ''' <summary>
     ''' Each handle from USB3106_FILE_Create should be passed here once when it is no longer needed.
     ''' </summary>
