@@ -11,31 +11,30 @@ Module Sys
         ' An upper bound of 16384 gives 16385 elements; only the first 16384 are filled and
         ' written.
         Dim DAPowerOnVal() As Int32 = New Int32(nDataSize) {}
-        Dim nOutputRange As UInt32 = 0
         Dim nClockSource As UInt32
         Dim hdevice As IntPtr
         Dim bNotEmpty() As Int32 = New Int32(3) {}
         Dim bHalf() As Int32 = New Int32(3) {}
         Dim bOverflow() As Int32 = New Int32(3) {}
         Dim DAPara As PCI2007_PARA_DA
-        Dim pDevice As Int32
+        Dim nDeviceID As Int32
         Const Amp As Int32 = 1024 * 64
-        Dim nFrequency() As UInt32 = New UInt32(3) {}
-        Dim i, j As Int32
+        Dim nOutputRange() As UInt32 = New UInt32(3) {}
+        Dim i, nPeriod As Int32
 
-        pDevice = 0
-        hdevice = PCI2007_CreateDevice(pDevice)
+        nDeviceID = 0
+        hdevice = PCI2007_CreateDevice(nDeviceID)
         If (hdevice = -1) Then
             Console.WriteLine("Create Error...")
             _getch()
             Return
         End If
 
-        j = 256
-        For i = 0 To 16383
+        nPeriod = 256
+        For i = 0 To nDataSize - 1
             ' Amp/2 is 32768, so i = 0 gives 32767 and i = 64 gives about 65535; one period is
             ' close to 256 samples.
-            DAPowerOnVal(i) = CInt((System.Math.Sin(6.28 * i / j) * ((Amp) / 2)) + ((Amp / 2) - 1))
+            DAPowerOnVal(i) = CInt((System.Math.Sin(6.28 * i / nPeriod) * ((Amp) / 2)) + ((Amp / 2) - 1))
         Next
 
         DAPara.bEnableTimer0 = True
@@ -59,8 +58,8 @@ Module Sys
             End If
             ' Holds the range code 0-3, matching PXI2007_OUTPUT_*; the channel must be 0-3 or this
             ' index throws.
-            nFrequency(nDAChannel) = CUInt(SelectOutputRange())
-            PXI2007_SetOutputRangeDA(hdevice, nFrequency(0))
+            nOutputRange(nDAChannel) = CUInt(SelectOutputRange())
+            PXI2007_SetOutputRangeDA(hdevice, nOutputRange(0))
             If PCI2007_WriteDeviceProDA(hdevice, DAPowerOnVal(0), CUInt(nDataSize), nDAChannel) = 0 Then
                 Console.WriteLine("Write Device AD Error....")
                 Exit While
