@@ -1,6 +1,4 @@
 using System;
-using System.Timers;
-using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 
 namespace Sys
