@@ -91,7 +91,7 @@ Module ART2153
    ''' </summary>
    Public Declare Function ART2153_ReadFile Lib "ART2153" (ByVal hFileObject As IntPtr, ByRef pDataBuffer As UShort, ByVal OffsetBytes As UInt32, ByVal nReadSizeBytes As UInt32) As Boolean
    Public Declare Function ART2153_GetFileLength Lib "ART2153" (ByVal hFileObject As IntPtr) As UInt32
-   Public Declare Function ART2153_SetFileOffset Lib "ART2153" (ByVal hFile1Object As IntPtr, ByVal nOffsetBytes As UInt32) As Boolean
+   Public Declare Function ART2153_SetFileOffset Lib "ART2153" (ByVal hFileObject As IntPtr, ByVal nOffsetBytes As UInt32) As Boolean
    Public Declare Function ART2153_ReleaseFile Lib "ART2153" (ByVal hFileObject As IntPtr) As Boolean
    ''' <summary>
    ''' ULong here is the 64-bit Visual Basic type, so byte counts above 4 GB fit.
