@@ -108,7 +108,7 @@ Module Sys
             chValue = Convert.ToInt32(Console.ReadLine())
             If (chValue < 0) Or (chValue > 3) Then Continue Do
             Return (chValue)
-        Loop While (1)
+        Loop
     End Function
 
 End Module
